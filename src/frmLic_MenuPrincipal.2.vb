@@ -1,0 +1,14 @@
+Imports CrystalDecisions.CrystalReports.Engine
+Imports CrystalDecisions.Shared
+Imports System.Windows.Forms.DataGrid
+Imports System.Data.SqlClient
+Imports System.Net.WebRequestMethods
+Imports System.Management
+Partial Public Class frmLic_MenuPrincipal
+    Inherits System.Windows.Forms.Form
+
+#Region " Código generado por el Diseñador de Windows Forms "
+
+#End Region
+
+End Class
