@@ -116,6 +116,7 @@ Partial Public Class frmLic_MenuPrincipal
             mPswSft = Mid(strLinea, 21, 10).Trim
             mPswUti = Mid(strLinea, 31, 10).Trim
             mPswSql = Mid(strLinea, 41, 10).Trim
+            modPswSql = mPswSql
             mPswBd = Mid(strLinea, 51, 10).Trim
             mPswSrv = Mid(strLinea, 61, 10).Trim
             mPswLic = Mid(strLinea, 71, 10).Trim

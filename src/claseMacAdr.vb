@@ -1,0 +1,2 @@
+Public Class claseMacAdr
+End Class

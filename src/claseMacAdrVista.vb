@@ -1,0 +1,2 @@
+Public Class claseMacAdrVista
+End Class

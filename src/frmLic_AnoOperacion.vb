@@ -1,0 +1,3 @@
+Public Class frmLic_AnoOperacion
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmLic_BorrarSeguridad
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmLic_ConsultarSeguridad
+    Inherits System.Windows.Forms.Form
+End Class

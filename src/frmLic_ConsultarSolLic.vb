@@ -1,0 +1,3 @@
+Public Class frmLic_ConsultarSolLic
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmLic_Enviando
+    Inherits System.Windows.Forms.Form
+End Class

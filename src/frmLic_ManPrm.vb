@@ -1,0 +1,3 @@
+Public Class frmLic_ManPrm
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,15 @@
+' Stand-in for CrystalDecisions.Shared (Crystal Reports, which cannot run here):
+' only the export format enum and the parameter field interface the program uses.
+
+Namespace CrystalDecisions.Shared
+
+    Public Enum ExportFormatType
+        NoFormat = 0
+        PortableDocFormat = 1
+    End Enum
+
+    Public Interface IParameterField
+        ReadOnly Property Name() As String
+    End Interface
+
+End Namespace
