@@ -48,4 +48,34 @@ Public Module Ayudante
         Return frm
     End Function
 
+    ' Cadena de conexión al stand-in de SQL Server (SQLSERVER en /etc/hosts), como la arma
+    ' Define_conexion.
+    Public Function Cadena(ByVal strBD As String) As String
+        Return "Data Source=SQLSERVER;User ID=sa;Password=x;Initial Catalog=" & strBD & ";POOLING=FALSE"
+    End Function
+
+    ' Lo que las validaciones de inicio dejan asignado.
+    Public Sub Conectar()
+        modSvrSql = "SQLSERVER" : mSvr = "SQLSERVER" : modPswSql = "x"
+        modClaveLicencia = "0001" : modAno = "2026" : modSistema = 1
+        modstrCnnBDSEG = Cadena("BDSeg")
+        modstrCnnBDAUT = Cadena("BDAut")
+        modstrcnnBDPol = Cadena("BDPol")
+        modstrcnnBDOpe = Cadena("BDOpe_0001_2026")
+    End Sub
+
+    ' Ejecuta SQL en el stand-in; los valores van como parámetros @p0, @p1...
+    Public Function Ejecutar(ByVal strBD As String, ByVal strSql As String, ParamArray valores() As Object) As DataTable
+        Using cnn As New SqlConnection(Cadena(strBD))
+            cnn.Open()
+            Dim cmd As New SqlCommand(strSql, cnn)
+            For i As Integer = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, If(valores(i), DBNull.Value))
+            Next
+            Dim dat As New DataTable
+            dat.Load(cmd.ExecuteReader())
+            Return dat
+        End Using
+    End Function
+
 End Module
