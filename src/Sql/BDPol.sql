@@ -15,3 +15,28 @@ CREATE TABLE PolPrm (
     PolPrm_Col12 varchar(10),
     PolPrm_eMailLicSol varchar(100)
 );
+
+-- Solicitudes de licencias grabadas, una por folio.
+CREATE TABLE PolSolLic (
+    PolSolLic_Folio varchar(8),
+    PolSolLic_Fecha datetime,
+    PolSolLic_Hora varchar(8),
+    PolSolLic_Tiempo varchar(8),
+    PolSolLic_NumAse varchar(10),
+    PolSolLic_NomAse varchar(60),
+    PolSolLic_NumCli varchar(10),
+    PolSolLic_NomFis varchar(80),
+    PolSolLic_NomCom varchar(80),
+    PolSolLic_LicZalvirio varchar(6),
+    PolSolLic_LicPc varchar(6),
+    PolSolLic_Descripcion varchar(200),
+    PolSolLic_Software varchar(50),
+    PolSolLic_Cnx varchar(1),
+    PolSolLic_Costo decimal(18,2)
+);
+
+-- Último folio de solicitud asignado.
+CREATE TABLE PolFolios (
+    PolFolios_Cve varchar(4),
+    PolFolios_Folio int
+);
