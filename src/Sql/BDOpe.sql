@@ -116,3 +116,14 @@ CREATE TABLE OpeCiu (
     OpeCiu_Estado varchar(60),
     OpeCiu_Pais varchar(60)
 );
+
+CREATE TABLE OpeCli (
+    OpeCli_Cve varchar(10),
+    OpeCli_Nom varchar(80),
+    OpeCli_NomCom varchar(80),
+    OpeCli_CveCiu varchar(10),
+    OpeCli_Gpo varchar(10),
+    OpeCli_Zon varchar(10),
+    OpeCli_eMail1 varchar(100),
+    OpeCli_eMail2 varchar(100)
+);

@@ -40,3 +40,22 @@ CREATE TABLE PolFolios (
     PolFolios_Cve varchar(4),
     PolFolios_Folio int
 );
+
+-- Pólizas de sistemas, soporte y actualización de cada cliente.
+CREATE TABLE PolPol (
+    PolPol_NumCli varchar(10),
+    PolPol_Sis smallint,
+    PolPol_FecIniSis datetime,
+    PolPol_FecFinSis datetime,
+    PolPol_Sop smallint,
+    PolPol_FecIniSop datetime,
+    PolPol_FecFinSop datetime,
+    PolPol_Act smallint
+);
+
+-- Software vendido a cada cliente: clave del sistema y su posición en los vectores.
+CREATE TABLE PolVta (
+    PolVta_NumCli varchar(10),
+    PolVta_Sis varchar(6),
+    PolVta_Pos smallint
+);

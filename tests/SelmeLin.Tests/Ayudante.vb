@@ -48,6 +48,22 @@ Public Module Ayudante
         Return frm
     End Function
 
+    ' La forma principal como la deja su Load después de las validaciones y el acceso.
+    Public Function FormaLista() As frmLic_MenuPrincipal
+        Dim frm As frmLic_MenuPrincipal = FormaSinInicio()
+        frm.Show()
+        For Each strRutina As String In {"Crea_controles", "Inicializar_Campos", "Exhibe_Cli"}
+            Llamar(frm, strRutina)
+        Next
+        Llamar(frm, "ActivarInactivar_controles", False)
+        Return frm
+    End Function
+
+    ' Botón Iniciar de la barra de herramientas.
+    Public Sub Iniciar(ByVal frm As frmLic_MenuPrincipal)
+        Llamar(frm, "tbaPrincipal_ButtonClick", frm.tbaPrincipal, New ToolBarButtonClickEventArgs(frm.tbaPrincipal.Buttons(2)))
+    End Sub
+
     ' Cadena de conexión al stand-in de SQL Server (SQLSERVER en /etc/hosts), como la arma
     ' Define_conexion.
     Public Function Cadena(ByVal strBD As String) As String
