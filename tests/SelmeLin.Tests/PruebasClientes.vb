@@ -4,6 +4,12 @@ Public Class PruebasClientes
     Private frm As frmLic_MenuPrincipal
 
     Public Sub New()
+        Datos_Clientes()
+        frm = FormaLista()
+    End Sub
+
+    ' Clientes 00123 (ACME), 00200 (BETA) y 09999 (NOVA), sin pólizas, ventas ni solicitudes.
+    Public Shared Sub Datos_Clientes()
         Conectar()
         Iniciar_Dialogos()
         For Each strTabla As String In {"OpeCli", "OpeCiu"}
@@ -17,7 +23,6 @@ Public Class PruebasClientes
         Ejecutar("BDOpe_0001_2026", "INSERT INTO OpeCli VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)", "00123", "ACME SA DE CV", "Tienda Acme", "07", "G1", "Z1", "acme@cliente.test", Nothing)
         Ejecutar("BDOpe_0001_2026", "INSERT INTO OpeCli VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)", "00200", "BETA SA", "Zeta", "07", "G1", "Z2", Nothing, Nothing)
         Ejecutar("BDOpe_0001_2026", "INSERT INTO OpeCli VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)", "09999", "NOVA SISTEMAS", "Nova", "07", "G2", "Z1", Nothing, Nothing)
-        frm = FormaLista()
     End Sub
 
     Private Function Renglones(ByVal grd As String) As Integer
