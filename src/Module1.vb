@@ -67,7 +67,7 @@ Module Module1
         Try
             cnnBDSEG.Open()
             Dim cmdSeg As New SqlCommand("INSERT INTO SegSeguridad (SegSeguridad_ClaveUsuario, SegSeguridad_Sistema, SegSeguridad_Tipo, SegSeguridad_Actividad, SegSeguridad_Fecha, SegSeguridad_Hora) VALUES (@Usu, @Sis, @Tip, @Act, @Fec, @Hor)", cnnBDSEG)
-            cmdSeg.Parameters.AddWithValue("@Usu", If(modClaveUsuario, ""))
+            cmdSeg.Parameters.AddWithValue("@Usu", If(modClaveUsuarioAcceso, ""))
             cmdSeg.Parameters.AddWithValue("@Sis", modSistema)
             cmdSeg.Parameters.AddWithValue("@Tip", If(strTipo, ""))
             cmdSeg.Parameters.AddWithValue("@Act", If(strActividad, ""))

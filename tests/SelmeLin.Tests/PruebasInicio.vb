@@ -68,7 +68,7 @@ Public Class PruebasDespuesDelAcceso
     <Fact>
     Public Sub Registra_seguridad_EntradaYSalidaAlCerrar()
         Ejecutar("BDSeg", "DELETE FROM SegSeguridad")
-        modClaveUsuario = "ANA"
+        modClaveUsuarioAcceso = "ANA"
         strTipo = "E" : strActividad = "Entrada"
         Registra_seguridad()
         Dim frm As frmLic_MenuPrincipal = FormaSinInicio()
