@@ -1,8 +1,6 @@
 '------------------------------------------------------------------------------
 ' Arranque del sistema: frmLic_MenuPrincipal es la forma principal.
 '------------------------------------------------------------------------------
-Option Strict On
-Option Explicit On
 
 Namespace My
 
