@@ -1,7 +1,8 @@
 Imports System.Reflection
 
 ' Ayudante de las pruebas: cierra los diálogos modales (MessageBox y formas con ShowDialog) y
-' guarda sus textos, y da acceso a los miembros privados de las formas.
+' guarda sus textos (de una forma, su título y sus etiquetas), y da acceso a los miembros
+' privados de las formas.
 Public Module Ayudante
 
     Public Textos As New List(Of String)
@@ -18,7 +19,7 @@ Public Module Ayudante
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
             If frm.Modal Then
                 Dim fldTexto As FieldInfo = frm.GetType().GetField("msgbox_text", Flags)
-                Textos.Add(If(fldTexto Is Nothing, frm.Text, CStr(fldTexto.GetValue(frm))))
+                Textos.Add(If(fldTexto Is Nothing, frm.Text & String.Concat(frm.Controls.OfType(Of Label).Select(Function(lbl) vbLf & lbl.Text)), CStr(fldTexto.GetValue(frm))))
                 frm.Close()
             End If
         Next

@@ -104,3 +104,48 @@ Public Class PruebasSolicitud
     End Sub
 
 End Class
+
+' Botones Calculadora (4) y Acerca de (10) de la barra de herramientas.
+Public Class PruebasBarra
+
+    Private frm As frmLic_MenuPrincipal = FormaSinInicio()
+
+    Public Sub New()
+        Iniciar_Dialogos()
+        frm.Show()
+    End Sub
+
+    Private Sub Boton(ByVal intBoton As Integer)
+        Llamar(frm, "tbaPrincipal_ButtonClick", frm.tbaPrincipal, New ToolBarButtonClickEventArgs(frm.tbaPrincipal.Buttons(intBoton)))
+    End Sub
+
+    <Fact>
+    Public Sub Calculadora_ArrancaCalcExeYAvisaSiFalta()
+        Dim strPF As String = Path.Combine(Path.GetTempPath(), "pf_" & Guid.NewGuid().ToString("N"))
+        Dim strCalc As String = Path.Combine(strPF, "Sistemas SIERRA", "Solicitud de Licencias", "Calc.exe")
+        Dim strMarca As String = Path.Combine(strPF, "marca")
+        Directory.CreateDirectory(Path.GetDirectoryName(strCalc))
+        Asignar(frm, "strPF", strPF)
+        Boton(4)
+        Assert.Single(Textos)
+        File.WriteAllText(strCalc, "#!/bin/sh" & vbLf & "touch '" & strMarca & "'" & vbLf)
+        Process.Start("chmod", "+x '" & strCalc & "'").WaitForExit()
+        Boton(4)
+        Dim datLimite As Date = Now.AddSeconds(10)
+        Do Until File.Exists(strMarca) OrElse Now > datLimite
+            Threading.Thread.Sleep(100)
+        Loop
+        Assert.True(File.Exists(strMarca))
+        Assert.Single(Textos)
+    End Sub
+
+    <Fact>
+    Public Sub AcercaDe_MuestraLicenciaYEmpresa()
+        modClaveLicencia = "0001" : modNombreEmpresa = "Nortec Pruebas"
+        Boton(10)
+        Assert.Single(Textos)
+        Assert.Contains("Licencia 0001", Textos(0))
+        Assert.Contains("Nortec Pruebas", Textos(0))
+    End Sub
+
+End Class
