@@ -60,9 +60,14 @@ Public Module Ayudante
         Return frm
     End Function
 
+    ' Un botón de la barra de herramientas de la forma principal.
+    Public Sub Pulsar(ByVal frm As frmLic_MenuPrincipal, ByVal intBoton As Integer)
+        Llamar(frm, "tbaPrincipal_ButtonClick", frm.tbaPrincipal, New ToolBarButtonClickEventArgs(frm.tbaPrincipal.Buttons(intBoton)))
+    End Sub
+
     ' Botón Iniciar de la barra de herramientas.
     Public Sub Iniciar(ByVal frm As frmLic_MenuPrincipal)
-        Llamar(frm, "tbaPrincipal_ButtonClick", frm.tbaPrincipal, New ToolBarButtonClickEventArgs(frm.tbaPrincipal.Buttons(2)))
+        Pulsar(frm, 2)
     End Sub
 
     ' Cadena de conexión al stand-in de SQL Server (SQLSERVER en /etc/hosts), como la arma

@@ -45,7 +45,7 @@ Public Class PruebasSolicitud
         CType(Campo(frm, "_txtLicPc"), TextBox).Text = strPc
         CType(Campo(frm, "_txtDesAse"), TextBox).Text = strDes
         CType(Campo(frm, "_chkCnt"), CheckBox).Checked = True
-        Llamar(frm, "tbaPrincipal_ButtonClick", frm.tbaPrincipal, New ToolBarButtonClickEventArgs(frm.tbaPrincipal.Buttons(6)))
+        Pulsar(frm, 6)
     End Sub
 
     Private Function Grabadas() As Integer
@@ -115,10 +115,6 @@ Public Class PruebasBarra
         frm.Show()
     End Sub
 
-    Private Sub Boton(ByVal intBoton As Integer)
-        Llamar(frm, "tbaPrincipal_ButtonClick", frm.tbaPrincipal, New ToolBarButtonClickEventArgs(frm.tbaPrincipal.Buttons(intBoton)))
-    End Sub
-
     <Fact>
     Public Sub Calculadora_ArrancaCalcExeYAvisaSiFalta()
         Dim strPF As String = Path.Combine(Path.GetTempPath(), "pf_" & Guid.NewGuid().ToString("N"))
@@ -126,11 +122,11 @@ Public Class PruebasBarra
         Dim strMarca As String = Path.Combine(strPF, "marca")
         Directory.CreateDirectory(Path.GetDirectoryName(strCalc))
         Asignar(frm, "strPF", strPF)
-        Boton(4)
+        Pulsar(frm, 4)
         Assert.Single(Textos)
         File.WriteAllText(strCalc, "#!/bin/sh" & vbLf & "touch '" & strMarca & "'" & vbLf)
         Process.Start("chmod", "+x '" & strCalc & "'").WaitForExit()
-        Boton(4)
+        Pulsar(frm, 4)
         Dim datLimite As Date = Now.AddSeconds(10)
         Do Until File.Exists(strMarca) OrElse Now > datLimite
             Threading.Thread.Sleep(100)
@@ -142,7 +138,7 @@ Public Class PruebasBarra
     <Fact>
     Public Sub AcercaDe_MuestraLicenciaYEmpresa()
         modClaveLicencia = "0001" : modNombreEmpresa = "Nortec Pruebas"
-        Boton(10)
+        Pulsar(frm, 10)
         Assert.Single(Textos)
         Assert.Contains("Licencia 0001", Textos(0))
         Assert.Contains("Nortec Pruebas", Textos(0))
