@@ -16,9 +16,10 @@ sleep 2
 kill -0 $svr 2>/dev/null || { cat tests/out/sqlserver.log; echo "the SQL Server stand-in did not start"; exit 1; }
 runner=$(find ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48 -name xunit.console.exe | head -1)
 # A nursery this large keeps the collector (and Font finalizers, which race libgdiplus drawing
-# on the UI thread and can crash Mono) out of the run.
+# on the UI thread and can crash Mono) out of the run. -noappdomain: unloading the tests' domain
+# can deadlock Mono at exit (its timer thread is aborted while the runner exits).
 MONO_GC_PARAMS=nursery-size=1g MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" \
-  mono "$runner" tests/out/tests/SelmeLin.Tests.dll -parallel none -noshadow | tee tests/out/result.txt
+  mono "$runner" tests/out/tests/SelmeLin.Tests.dll -parallel none -noshadow -noappdomain | tee tests/out/result.txt
 rc=${PIPESTATUS[0]}
 total=$(grep -oE "Total: [0-9]+" tests/out/result.txt | grep -oE "[0-9]+" || echo 0)
 failed=$(grep -oE "Failed: [0-9]+" tests/out/result.txt | grep -oE "[0-9]+" || echo 0)
