@@ -735,7 +735,7 @@ Partial Public Class frmLic_MenuPrincipal
         Finally
             cmdLic.Dispose()
             dapLic.Dispose()
-            darLic.Close()
+            If darLic IsNot Nothing Then darLic.Close()
             cnnBDAUTLics.Close()
             cnnBDAUTLics.Dispose()
         End Try

@@ -470,7 +470,7 @@ Partial Public Class frmLic_MenuPrincipal
             ' The connection is disposed here. Each call sets the connection string and opens it
             ' again.
             dapOpe.Dispose()
-            darOpe.Close()
+            If darOpe IsNot Nothing Then darOpe.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
 
@@ -529,7 +529,7 @@ Partial Public Class frmLic_MenuPrincipal
             'Libera recursos
             Me.cmdPrm.Dispose()
             Me.dapPrm.Dispose()
-            Me.darPrm.Close()
+            If Me.darPrm IsNot Nothing Then Me.darPrm.Close()
             Me.cnnBDPol.Close()
             Me.cnnBDPol.Dispose()
         End Try
@@ -586,7 +586,7 @@ Partial Public Class frmLic_MenuPrincipal
             'Libera recursos
             Me.cmdCiudades.Dispose()
             Me.dapCiudades.Dispose()
-            Me.darCiudades.Close()
+            If Me.darCiudades IsNot Nothing Then Me.darCiudades.Close()
             Me.cnnBDOpeCiu.Close()
             Me.cnnBDOpeCiu.Dispose()
         End Try

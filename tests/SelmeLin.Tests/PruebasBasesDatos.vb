@@ -40,6 +40,13 @@ Public Class PruebasBasesDatos
         Assert.Equal("smtp.live.com", mSvrSmtp)
         Assert.Equal("587", mPtoSmtp)
         Assert.Equal(11D, mIva1)
+        ' Consulta que falla en la primera llamada (base sin OpePrm): avisa, cierra la conexión y
+        ' no deja escapar nada.
+        modstrcnnBDOpe = Cadena("BDPol")
+        frm = FormaSinInicio()
+        Llamar(frm, "Leer_ParametrosOpe")
+        Assert.Contains(Textos, Function(t) t.Contains("OpePrm"))
+        Assert.Equal(ConnectionState.Closed, DirectCast(Campo(frm, "cnnBDOpe"), SqlConnection).State)
     End Sub
 
     <Fact>
@@ -52,6 +59,11 @@ Public Class PruebasBasesDatos
         Assert.Equal(1.25D, mHorSop)
         Assert.Equal("1100", mVecPol)
         Assert.Equal("licencias@nortec.test", meMailLicSol)
+        modstrcnnBDPol = Cadena("BDSeg")
+        frm = FormaSinInicio()
+        Llamar(frm, "Leer_ParametrosPol")
+        Assert.Contains(Textos, Function(t) t.Contains("PolPrm"))
+        Assert.Equal(ConnectionState.Closed, DirectCast(Campo(frm, "cnnBDPol"), SqlConnection).State)
     End Sub
 
     <Fact>
