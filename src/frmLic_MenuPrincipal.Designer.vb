@@ -185,8 +185,8 @@ Partial Public Class frmLic_MenuPrincipal
         Me.NomC = New DataGridTextBoxColumnNoActiveCell
         Me.NomComC = New DataGridTextBoxColumnNoActiveCell
         Me.CiuC = New DataGridTextBoxColumnNoActiveCell
-        Me.ZonC = New DataGridTextBoxColumnNoActiveCell
         Me.GpoC = New DataGridTextBoxColumnNoActiveCell
+        Me.ZonC = New DataGridTextBoxColumnNoActiveCell
         CType(Me.grdCli, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox7.SuspendLayout()
         Me.GroupBox8.SuspendLayout()
@@ -389,7 +389,7 @@ Partial Public Class frmLic_MenuPrincipal
         'DataGridTableStyle1
         '
         Me.DataGridTableStyle1.DataGrid = Me.grdCli
-        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.CveC, Me.NomC, Me.NomComC, Me.CiuC, Me.ZonC, Me.GpoC})
+        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.CveC, Me.NomC, Me.NomComC, Me.CiuC, Me.GpoC, Me.ZonC})
         Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.ControlText
         Me.DataGridTableStyle1.MappingName = "tabCli"
         Me.DataGridTableStyle1.ReadOnly = True
@@ -1931,27 +1931,27 @@ Partial Public Class frmLic_MenuPrincipal
         Me.CiuC.ReadOnly = True
         Me.CiuC.Width = 150
         '
-        'ZonC
-        '
-        Me.ZonC.Alignment = System.Windows.Forms.HorizontalAlignment.Center
-        Me.ZonC.Format = ""
-        Me.ZonC.FormatInfo = Nothing
-        Me.ZonC.HeaderText = "Gpo"
-        Me.ZonC.MappingName = "aGpo"
-        Me.ZonC.NullText = ""
-        Me.ZonC.ReadOnly = True
-        Me.ZonC.Width = 30
-        '
         'GpoC
         '
         Me.GpoC.Alignment = System.Windows.Forms.HorizontalAlignment.Center
         Me.GpoC.Format = ""
         Me.GpoC.FormatInfo = Nothing
-        Me.GpoC.HeaderText = "Zon"
-        Me.GpoC.MappingName = "aZon"
+        Me.GpoC.HeaderText = "Gpo"
+        Me.GpoC.MappingName = "aGpo"
         Me.GpoC.NullText = ""
         Me.GpoC.ReadOnly = True
         Me.GpoC.Width = 30
+        '
+        'ZonC
+        '
+        Me.ZonC.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.ZonC.Format = ""
+        Me.ZonC.FormatInfo = Nothing
+        Me.ZonC.HeaderText = "Zon"
+        Me.ZonC.MappingName = "aZon"
+        Me.ZonC.NullText = ""
+        Me.ZonC.ReadOnly = True
+        Me.ZonC.Width = 30
         '
         'frmLic_MenuPrincipal
         '

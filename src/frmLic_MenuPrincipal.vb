@@ -356,8 +356,8 @@ Partial Public Class frmLic_MenuPrincipal
     Friend WithEvents NomC As DataGridTextBoxColumnNoActiveCell
     Friend WithEvents NomComC As DataGridTextBoxColumnNoActiveCell
     Friend WithEvents CiuC As DataGridTextBoxColumnNoActiveCell
-    Friend WithEvents ZonC As DataGridTextBoxColumnNoActiveCell
     Friend WithEvents GpoC As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents ZonC As DataGridTextBoxColumnNoActiveCell
     Private WithEvents ToolBarButton5 As ToolBarButton
     Private WithEvents grdLic As DataGrid
     Private WithEvents Label7 As Label
