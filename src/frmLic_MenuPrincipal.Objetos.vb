@@ -178,7 +178,7 @@ Partial Public Class frmLic_MenuPrincipal
     ''' VB gives the upper bound here, so this array has four slots, 0 to 3, which matches
     ''' intMaxOpc.
     ''' </summary>
-    Dim ctrlMenu(3) As MenuItem
+    Dim ctrlMenu(intMaxOpc) As MenuItem
     ''' <summary>
     ''' Kept as a String, like strPrmReg, so the leading zeros survive.
     ''' </summary>
@@ -213,9 +213,9 @@ Partial Public Class frmLic_MenuPrincipal
     ''' loops that use it as their limit would otherwise miss slots or run past the end.
     ''' </summary>
     Dim intMaxSistemas As Integer = 49
-    Dim ctrlFec(49) As Control
-    Dim ctrlSis(49) As CheckBox
-    Dim ctrlSta(49) As CheckBox
+    Dim ctrlFec(intMaxSistemas) As Control
+    Dim ctrlSis(intMaxSistemas) As CheckBox
+    Dim ctrlSta(intMaxSistemas) As CheckBox
 
     Dim strManualSis As String = "Man_SolicitudDeLicencias.pdf"
     Dim strPathManOtr As String = "/SierraDocumentacion/Sierra/Manuales/Software/Otros/"
