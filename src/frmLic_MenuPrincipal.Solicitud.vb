@@ -86,12 +86,12 @@ Partial Public Class frmLic_MenuPrincipal
             If ctrlSis(intJ) IsNot Nothing AndAlso ctrlSis(intJ).Checked Then strSft = strSft & ctrlSis(intJ).Text & If(Mid(strVecVta, intJ + 1, 1) = "1", "", " (demo)") & " "
         Next
         strMensaje = If(InStr(strSft, "(demo)") > 0, Label7.Text, "")
-        Dim strValores() As Object = {modNombreEmpresa, lblFolio.Text, lblNumAse.Text & " " & lblNomAse.Text, lblNumCli.Text & " " & lblNomFis.Text, lblNomCom.Text, strSft.Trim, _
+        Dim objValores() As Object = {modNombreEmpresa, lblFolio.Text, lblNumAse.Text & " " & lblNomAse.Text, lblNumCli.Text & " " & lblNomFis.Text, lblNomCom.Text, strSft.Trim, _
                                       txtLicZalvirio.Text & " - " & txtLicPc.Text, txtDesAse.Text.Trim, dtpFecSol.Value.ToShortDateString, strHorAse, strTieAse, strMensaje, _
                                       decCtoAse, lblMsg.Text, meMailLicSol}
         Dim strNombres() As String = {"NombreEmpresa", "Folio", "Asesor", "Fiscal", "Comercial", "Sistema", "Solicitante", "Descripcion", "Fecha", "Hora", "Tiempo", "Mensaje", "Costo", "Mensaje2", "Mail"}
         For intJ = 0 To strNombres.Length - 1
-            cyrSol.SetParameterValue(strNombres(intJ), strValores(intJ))
+            cyrSol.SetParameterValue(strNombres(intJ), objValores(intJ))
         Next
         strPdf = mPathPdf & lblFolio.Text & ".pdf"
         frmEnviando.Show()

@@ -6,14 +6,14 @@ Imports System.Threading
 Public Class PruebasSolicitud
 
     Private frm As frmLic_MenuPrincipal
-    Private strPdf As String = Path.Combine(Path.GetTempPath(), "pdf_" & Guid.NewGuid().ToString("N")) & "/"
+    Private strPathPdf As String = Path.Combine(Path.GetTempPath(), "pdf_" & Guid.NewGuid().ToString("N")) & "/"
     Private Correos As New List(Of String)
 
     Public Sub New()
         PruebasClientes.Datos_Clientes()
         Ejecutar("BDPol", "INSERT INTO PolFolios VALUES (@p0, @p1)", "0001", 41)
         Ejecutar("BDPol", "INSERT INTO PolPol VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)", "00123", 1S, Today.AddMonths(-6), Today.AddMonths(6), 0S, Nothing, Nothing, 0S)
-        mPathPdf = strPdf : mHorSis = 3D
+        mPathPdf = strPathPdf : mHorSis = 3D
         mSvrSmtp = "localhost" : mPtoSmtp = "2525" : mSegSmtp = "0" : mCveSmtp = "" : mCopia = ""
         mDeEmi = "ventas@nortec.test" : meMailLicSol = "licencias@nortec.test" : mAsuEmi = "Solicitud de licencia" : mMsgEmi = "Se anexa la solicitud."
         frm = FormaLista()
@@ -71,7 +71,7 @@ Public Class PruebasSolicitud
         Assert.StartsWith("1000", CStr(dat.Rows(0)(3)))
         Assert.Equal(0D, CDec(dat.Rows(0)(4)))
         Assert.Equal(42, CInt(Ejecutar("BDPol", "SELECT PolFolios_Folio FROM PolFolios").Rows(0)(0)))
-        Dim strTexto As String = File.ReadAllText(strPdf & "00000042.pdf", Text.Encoding.GetEncoding(28591))
+        Dim strTexto As String = File.ReadAllText(strPathPdf & "00000042.pdf", Text.Encoding.GetEncoding(28591))
         Assert.Contains("Folio: 00000042", strTexto)
         Assert.Contains("Descripcion: Licencia para la caja nueva", strTexto)
         Assert.Single(Correos)
