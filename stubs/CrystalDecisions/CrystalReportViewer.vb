@@ -27,8 +27,6 @@ Namespace CrystalDecisions.Windows.Forms
         ' Designer-set properties kept only as values.
         Public Property ActiveViewIndex() As Integer
         Public Property DisplayGroupTree() As Boolean = True
-        Public Property DisplayToolbar() As Boolean = True
-        Public Property SelectionFormula() As String = ""
 
         <System.ComponentModel.Browsable(False),
          System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>

@@ -153,16 +153,10 @@ Namespace CrystalDecisions.CrystalReports.Engine
     End Class
 
     Public Class Section
-        Public ReadOnly Property Name() As String
-
-        Public Sub New(ByVal name As String)
-            Me.Name = name
-        End Sub
     End Class
 
     Public Class ReportDefinition
-        Private ReadOnly mSections() As Section = {New Section("Section1"), New Section("Section2"),
-            New Section("Section3"), New Section("Section4"), New Section("Section5")}
+        Private ReadOnly mSections() As Section = {New Section(), New Section(), New Section(), New Section(), New Section()}
 
         Public ReadOnly Property Sections(ByVal index As Integer) As Section
             Get
@@ -182,7 +176,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
     Public Class ParameterFieldDefinition
         Implements IParameterField
 
-        Public ReadOnly Property Name() As String Implements IParameterField.Name
+        Public ReadOnly Property Name() As String
         Public Property Value() As Object
 
         Friend Sub New(ByVal name As String, ByVal value As Object)
@@ -193,38 +187,17 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
     ' A live view over the report's parameters, in the order they were first set.
     Public Class ParameterFieldDefinitions
-        Implements IEnumerable
-
         Private ReadOnly mList As List(Of ParameterFieldDefinition)
 
         Friend Sub New(ByVal list As List(Of ParameterFieldDefinition))
             mList = list
         End Sub
 
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return mList.Count
-            End Get
-        End Property
-
         Default Public ReadOnly Property Item(ByVal index As Integer) As ParameterFieldDefinition
             Get
                 Return mList(index)
             End Get
         End Property
-
-        Default Public ReadOnly Property Item(ByVal name As String) As ParameterFieldDefinition
-            Get
-                For Each p As ParameterFieldDefinition In mList
-                    If String.Equals(p.Name, name, StringComparison.OrdinalIgnoreCase) Then Return p
-                Next
-                Throw New ArgumentException("No parameter named " & name & ".", "name")
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return mList.GetEnumerator()
-        End Function
     End Class
 
 End Namespace

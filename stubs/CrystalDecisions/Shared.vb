@@ -4,12 +4,10 @@
 Namespace CrystalDecisions.Shared
 
     Public Enum ExportFormatType
-        NoFormat = 0
         PortableDocFormat = 1
     End Enum
 
     Public Interface IParameterField
-        ReadOnly Property Name() As String
     End Interface
 
 End Namespace
